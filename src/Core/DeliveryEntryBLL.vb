@@ -51,6 +51,24 @@ Namespace Cylaza.Sysatro.CAS.Core
                 " LEFT JOIN delreg_nurse l ON l.nr_slno = n.nr_slno AND l.drc_slno = @p0 ORDER BY n.nr_name", strDrSlno)
         End Function
 
+        ''' <summary>The entries (code, name) of master list strList whose name holds strTerm; none for an unknown list.</summary>
+        Public Function GetLookup(ByVal strList As String, ByVal strTerm As String) As DataTable
+            Dim strMaster As String
+            Select Case strList
+                Case "deltype"
+                    strMaster = "SELECT dtc_code AS code, dtc_desc AS name FROM deltype"
+                Case "anaesthesia"
+                    strMaster = "SELECT anc_code AS code, anc_desc AS name FROM anaesthesia"
+                Case "doctor"
+                    strMaster = "SELECT do_code AS code, do_name AS name FROM doctor"
+                Case "unit"
+                    strMaster = "SELECT utc_code AS code, utc_desc AS name FROM unit"
+                Case Else
+                    Return New DataTable
+            End Select
+            Return GetTable("SELECT code, name FROM (" & strMaster & ") m WHERE strpos(lower(name), lower(@p0::text)) > 0 ORDER BY name", If(strTerm, ""))
+        End Function
+
         ''' <summary>Stores a new record under a new serial number, with its links; False where the database refuses it.</summary>
         Public Function Save(ByVal objDelivery As DeliveryDto, ByVal objNurses As List(Of DelregNurseDto), ByVal objDoctors As List(Of DelregDoctorDto)) As Boolean
             Return Store(objDelivery, objNurses, objDoctors, True)
