@@ -7,8 +7,9 @@ RUN=$ROOT/.run
 
 install() {
     apt-get update
+    # mono-devel brings Mono's facades (netstandard.dll), which Npgsql's package DLLs load.
     DEBIAN_FRONTEND=noninteractive apt-get install -y --no-install-recommends \
-        mono-runtime libmono-system-web4.0-cil libmono-system-web-extensions4.0-cil libmono-system-data4.0-cil \
+        mono-runtime mono-devel libmono-system-web4.0-cil libmono-system-web-extensions4.0-cil libmono-system-data4.0-cil \
         libmono-system-configuration4.0-cil mono-fastcgi-server4 \
         nginx-light postgresql binutils-mingw-w64-x86-64 curl chromium chromium-driver
     (cd "$ROOT" && npm ci)

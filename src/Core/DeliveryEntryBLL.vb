@@ -1,5 +1,6 @@
 Imports System.Collections.Generic
 Imports System.Data
+Imports System.Reflection
 Imports Cylaza.Sysatro.CAS.Domain
 Imports Npgsql
 
@@ -81,24 +82,18 @@ Namespace Cylaza.Sysatro.CAS.Core
 
         Private Function Store(ByVal objDelivery As DeliveryDto, ByVal objNurses As List(Of DelregNurseDto), ByVal objDoctors As List(Of DelregDoctorDto), ByVal blnNew As Boolean) As Boolean
             Dim objValues As List(Of Object) = Values(objDelivery)
-            Dim strParams As New List(Of String)
-            For intIndex As Integer = 0 To strColumns.Length - 1
-                strParams.Add("@p" & intIndex)
-            Next
             Try
                 Using objCon As NpgsqlConnection = OpenConnection(), objTran As NpgsqlTransaction = objCon.BeginTransaction()
                     Dim strSlno As String = objDelivery.DRC_SLNO
                     If blnNew Then
                         objValues.AddRange({objDelivery.PT_NO, objDelivery.IP_NO, objDelivery.DO_CODE})
                         strSlno = CStr(NewCommand(objCon, "INSERT INTO delreg (" & String.Join(", ", strColumns) & ", pt_no, ip_no, do_code, drc_slno) VALUES (" &
-                            String.Join(", ", strParams) & ", @p33, @p34, @p35, nextval('delreg_slno_seq')::varchar) RETURNING drc_slno", objValues.ToArray()).ExecuteScalar())
+                            String.Join(", ", Enumerable.Range(0, objValues.Count).Select(Function(i) "@p" & i)) & ", nextval('delreg_slno_seq')::varchar) RETURNING drc_slno",
+                            objValues.ToArray()).ExecuteScalar())
                     Else
                         objValues.Add(strSlno)
-                        Dim strSet As New List(Of String)
-                        For intIndex As Integer = 0 To strColumns.Length - 1
-                            strSet.Add(strColumns(intIndex) & " = " & strParams(intIndex))
-                        Next
-                        NewCommand(objCon, "UPDATE delreg SET " & String.Join(", ", strSet) & " WHERE drc_slno = @p33", objValues.ToArray()).ExecuteNonQuery()
+                        NewCommand(objCon, "UPDATE delreg SET " & String.Join(", ", strColumns.Select(Function(c, i) c & " = @p" & i)) &
+                            " WHERE drc_slno = @p" & strColumns.Length, objValues.ToArray()).ExecuteNonQuery()
                         NewCommand(objCon, "DELETE FROM delreg_doctor WHERE drc_slno = @p0", strSlno).ExecuteNonQuery()
                         NewCommand(objCon, "DELETE FROM delreg_nurse WHERE drc_slno = @p0", strSlno).ExecuteNonQuery()
                     End If
@@ -112,7 +107,8 @@ Namespace Cylaza.Sysatro.CAS.Core
                 End Using
                 Return True
             Catch ex As Exception
-                LogFailure(ex)
+                Dim objGenFun As New GenFunction()
+                objGenFun.AddToLogFile("Method : " & MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message, ex, "", "")
                 Return False
             End Try
         End Function
@@ -128,14 +124,10 @@ Namespace Cylaza.Sysatro.CAS.Core
                 End Using
                 Return True
             Catch ex As Exception
-                LogFailure(ex)
+                Dim objGenFun As New GenFunction()
+                objGenFun.AddToLogFile("Method : " & MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message, ex, "", "")
                 Return False
             End Try
         End Function
-
-        Private Sub LogFailure(ByVal ex As Exception)
-            Dim objGenFun As New GenFunction()
-            objGenFun.AddToLogFile("Method : " & New StackFrame(1).GetMethod().Name & " , Exception: " & ex.Message, ex, "", "")
-        End Sub
     End Class
 End Namespace
