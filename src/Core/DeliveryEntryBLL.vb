@@ -94,8 +94,7 @@ Namespace Cylaza.Sysatro.CAS.Core
                         objValues.Add(strSlno)
                         NewCommand(objCon, "UPDATE delreg SET " & String.Join(", ", strColumns.Select(Function(c, i) c & " = @p" & i)) &
                             " WHERE drc_slno = @p" & strColumns.Length, objValues.ToArray()).ExecuteNonQuery()
-                        NewCommand(objCon, "DELETE FROM delreg_doctor WHERE drc_slno = @p0", strSlno).ExecuteNonQuery()
-                        NewCommand(objCon, "DELETE FROM delreg_nurse WHERE drc_slno = @p0", strSlno).ExecuteNonQuery()
+                        DeleteLinks(objCon, strSlno)
                     End If
                     For Each objDoctor As DelregDoctorDto In objDoctors
                         NewCommand(objCon, "INSERT INTO delreg_doctor (drc_slno, do_code) VALUES (@p0, @p1)", strSlno, objDoctor.Docode).ExecuteNonQuery()
@@ -113,12 +112,16 @@ Namespace Cylaza.Sysatro.CAS.Core
             End Try
         End Function
 
+        Private Shared Sub DeleteLinks(ByVal objCon As NpgsqlConnection, ByVal strDrSlno As String)
+            NewCommand(objCon, "DELETE FROM delreg_doctor WHERE drc_slno = @p0", strDrSlno).ExecuteNonQuery()
+            NewCommand(objCon, "DELETE FROM delreg_nurse WHERE drc_slno = @p0", strDrSlno).ExecuteNonQuery()
+        End Sub
+
         ''' <summary>Removes record strDrSlno and its links; False where the database refuses it.</summary>
         Public Function Delete(ByVal strDrSlno As String) As Boolean
             Try
                 Using objCon As NpgsqlConnection = OpenConnection(), objTran As NpgsqlTransaction = objCon.BeginTransaction()
-                    NewCommand(objCon, "DELETE FROM delreg_doctor WHERE drc_slno = @p0", strDrSlno).ExecuteNonQuery()
-                    NewCommand(objCon, "DELETE FROM delreg_nurse WHERE drc_slno = @p0", strDrSlno).ExecuteNonQuery()
+                    DeleteLinks(objCon, strDrSlno)
                     NewCommand(objCon, "DELETE FROM delreg WHERE drc_slno = @p0", strDrSlno).ExecuteNonQuery()
                     objTran.Commit()
                 End Using
