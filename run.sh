@@ -49,6 +49,8 @@ start_site() {
         > "$dir/mono.log" 2>&1 < /dev/null &
     echo $! > "$dir/mono.pid"
     cat > "$dir/nginx.conf" <<CONF
+# Workers run as whoever starts the site, so they can read a checkout only its owner may enter.
+user $(id -un) $(id -gn);
 worker_processes 1;
 pid $dir/nginx.pid;
 error_log $dir/nginx-error.log;

@@ -40,8 +40,24 @@ Public Class DeliveryEntryBrowserTests
         For i = 0 To times.Count - 1
             Assert.Equal(i * 15, CInt(times(i).GetAttribute("data-hour")) * 60 + CInt(times(i).GetAttribute("data-minute")))
         Next
-        times.First().Click()
-        Assert.Matches("^\d\d/\d\d/\d{4} 12:00 AM$", B.Find("#txtdeliverydatetime").GetAttribute("value"))
+        If times.Count = 0 Then
+            ' Just after midnight today offers no time yet; the day before offers them all.
+            Dim dayBefore = serverTime.AddDays(-1)
+            picker.FindElement(By.CssSelector(String.Format("td.xdsoft_date[data-date='{0}'][data-month='{1}'][data-year='{2}']",
+                dayBefore.Day, dayBefore.Month - 1, dayBefore.Year))).Click()
+        End If
+        ' The list shows only the part it has scrolled to; pick a time from that part.
+        Dim shown As IWebElement = Nothing
+        B.WaitUntil(Function()
+                        shown = CType(B.Js("var box = arguments[0].getBoundingClientRect();
+                            return $(arguments[0]).find('.xdsoft_time').filter(function () {
+                                var r = this.getBoundingClientRect(); return r.top >= box.top && r.bottom <= box.bottom; })[0];",
+                            picker.FindElement(By.CssSelector(".xdsoft_time_box"))), IWebElement)
+                        Return shown IsNot Nothing
+                    End Function)
+        Dim picked = New DateTime(2000, 1, 1, CInt(shown.GetAttribute("data-hour")), CInt(shown.GetAttribute("data-minute")), 0)
+        shown.Click()
+        Assert.EndsWith(" " & picked.ToString("hh:mm tt", Globalization.CultureInfo.InvariantCulture), B.Find("#txtdeliverydatetime").GetAttribute("value"))
         ClosePickers()
 
         B.Find("#txtedd").Click()
