@@ -136,7 +136,7 @@ Partial Class NS_DeliveryEntry
                     strAge += dtInPatientInfo.Rows(0)("DayAge").ToString + "D"
                 End If
                 strAge += "</span>"
-                divLbl_PatientName.InnerHtml = dtInPatientInfo.Rows(0)("PatientName") & ",    " & strAge
+                divLbl_PatientName.InnerHtml = HttpUtility.HtmlEncode(dtInPatientInfo.Rows(0)("PatientName")) & ",    " & strAge
                 divLbl_NursingStation.InnerText = CStr(dtInPatientInfo.Rows(0)("NursingStation"))
                 divLbl_RoomType.InnerText = CStr(dtInPatientInfo.Rows(0)("RoomType"))
                 Dim strRoom As String
@@ -286,6 +286,7 @@ Partial Class NS_DeliveryEntry
                 Save = True
             Catch ex As Exception
                 objGenFun.AddToLogFile("Method : " & MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+                objGenFun.RunScript(Me, "ShowError('Error','Failed to save');DrawDatetimePicker();", True)
                 Save = False
             End Try
         Finally

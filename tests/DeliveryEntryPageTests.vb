@@ -1,6 +1,8 @@
 Imports System.Data
 Imports System.Globalization
 Imports System.IO
+Imports System.Net
+Imports System.Text.RegularExpressions
 Imports System.Threading.Tasks
 Imports Xunit
 
@@ -36,6 +38,19 @@ Public Class DeliveryEntryPageTests
         Assert.InRange(shown, DateTime.Now.AddMinutes(-2), DateTime.Now)
         Assert.Null(page.ValueOf("btndelete"))
         Assert.Equal("N", page.Fields("hdnstatus"))
+
+        ' An apostrophe or markup characters in a stored name neither break the page nor vanish from it.
+        Dim ptNo = "T" & Guid.NewGuid().ToString("N").Substring(0, 9)
+        Query("INSERT INTO patient (pt_no, pt_name, pt_sex) VALUES (@p0, 'Rani D''Cruz <Twin A>', 'F')", ptNo)
+        Query("INSERT INTO nurse (nr_slno, nr_name) VALUES (@p0, 'Mary D''Souza <Ward 3>')", ptNo)
+        Try
+            page = Await PageForm.Open(PageForm.PageUrl(NewAdmission(ptNo), ptNo))
+            Assert.StartsWith("Rani D'Cruz <Twin A>, ", page.InnerText("divLbl_PatientName"))
+            Assert.Contains("Mary D'Souza <Ward 3>", Regex.Matches(page.Html, "id=""hidNsname"" value='([^']*)'").Select(Function(m) WebUtility.HtmlDecode(m.Groups(1).Value)))
+            Assert.Contains("Mary D'Souza <Ward 3>", Regex.Matches(page.Html, "id=""rptconductrnus_\w+_lbldocname_\d+"">([^<]*)</label>").Select(Function(m) WebUtility.HtmlDecode(m.Groups(1).Value)))
+        Finally
+            Query("DELETE FROM nurse WHERE nr_slno = @p0", ptNo)
+        End Try
     End Function
 
     <Fact>

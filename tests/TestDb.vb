@@ -20,10 +20,10 @@ Public Module TestDb
         End Using
     End Function
 
-    ''' <summary>Admits sample patient PT1001 again under a new IP number, so that each test has a mother of its own.</summary>
-    Public Function NewAdmission() As String
+    ''' <summary>Admits a patient, sample patient PT1001 unless told, again under a new IP number, so that each test has a mother of its own.</summary>
+    Public Function NewAdmission(Optional ptNo As String = "PT1001") As String
         Dim ipNo = "T" & Guid.NewGuid().ToString("N").Substring(0, 12)
-        Query("INSERT INTO admission (ip_no, pt_no, admit_date, rm_code) VALUES (@p0, 'PT1001', '2026-12-14 09:30', 'W12')", ipNo)
+        Query("INSERT INTO admission (ip_no, pt_no, admit_date, rm_code) VALUES (@p0, @p1, '2026-12-14 09:30', 'W12')", ipNo, ptNo)
         Return ipNo
     End Function
 

@@ -1029,7 +1029,7 @@ Namespace ASP
             container = CType(target.BindingContainer, RepeaterItem)
             ' Writes the same DocName value as the hidden field above, as the label's visible
             ' text. Each row therefore carries the name twice.
-            target.SetDataBoundString(0, Convert.ToString(container.DataItem("DocName"), CultureInfo.CurrentCulture))
+            target.SetDataBoundString(0, HttpUtility.HtmlEncode(Convert.ToString(container.DataItem("DocName"), CultureInfo.CurrentCulture)))
         End Sub
 
         <DebuggerNonUserCode()>
@@ -1174,7 +1174,7 @@ Namespace ASP
         Private Function __BuildControl__control31() As DataBoundLiteralControl
             Dim __ctrl As DataBoundLiteralControl = New DataBoundLiteralControl(2, 1)
             __ctrl.TemplateControl = Me
-            ' Output is static string 0, then the bound NR_NAME, then static string 1. A name X
+            ' Output is static string 0, then the bound NR_NAME, HTML-encoded, then static string 1. A name X
             ' renders as value='X' inside a plain input. That input has an id but no name
             ' attribute, so browsers leave it out of the posted form; only client script can read
             ' it.
@@ -1188,7 +1188,7 @@ Namespace ASP
             Dim container As RepeaterItem
             Dim target As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
             container = CType(target.BindingContainer, RepeaterItem)
-            target.SetDataBoundString(0, Convert.ToString(container.DataItem("NR_NAME"), CultureInfo.CurrentCulture))
+            target.SetDataBoundString(0, HttpUtility.HtmlEncode(Convert.ToString(container.DataItem("NR_NAME"), CultureInfo.CurrentCulture)))
         End Sub
 
         <DebuggerNonUserCode()>
@@ -1203,7 +1203,7 @@ Namespace ASP
             Dim target As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
             container = CType(target.BindingContainer, RepeaterItem)
             ' The same NR_NAME also fills the visible label of the nurse row.
-            target.SetDataBoundString(0, Convert.ToString(container.DataItem("NR_NAME"), CultureInfo.CurrentCulture))
+            target.SetDataBoundString(0, HttpUtility.HtmlEncode(Convert.ToString(container.DataItem("NR_NAME"), CultureInfo.CurrentCulture)))
         End Sub
 
         <DebuggerNonUserCode()>
