@@ -270,14 +270,14 @@ Partial Class NS_DeliveryEntry
                 Next
                 If hdnstatus.Value <> "E" Then
                     If objDeliveryBal.Save(objdeilveryInfo, objNurseCollectionInfo, objdoctorsCollectionInfo) Then
-                        objGenFun.RunScript(Me, ("ShowError('Info','Data successfully saved');"), True)
+                        objGenFun.RunScript(Me, "ShowError('Info','Data successfully saved');", True)
                         LoadsavedsDetails()
                     Else
                         objGenFun.RunScript(Me, "ShowError('Error','Failed to save');DrawDatetimePicker();", True)
                     End If
                 Else
                     If objDeliveryBal.Update(objdeilveryInfo, objNurseCollectionInfo, objdoctorsCollectionInfo) Then
-                        objGenFun.RunScript(Me, ("ShowError('Info','Data successfully saved');"), True)
+                        objGenFun.RunScript(Me, "ShowError('Info','Data successfully saved');", True)
                         LoadsavedsDetails()
                     Else
                         objGenFun.RunScript(Me, "ShowError('Error','Failed to Save');DrawDatetimePicker();", True)

@@ -1642,7 +1642,7 @@ Namespace ASP
             ' back, when one of its listed triggers fires, or when server code calls Update on it.
             ' A postback that starts in UpdatePanel1 leaves the button bar as it was.
             __ctrl.UpdateMode = UpdatePanelUpdateMode.Conditional
-            If TypeOf CObj(__ctrl) Is IAttributeAccessor Then CType(__ctrl, IAttributeAccessor).SetAttribute("style", "width: 100%; height: 98%;")
+            If TypeOf __ctrl Is IAttributeAccessor Then CType(__ctrl, IAttributeAccessor).SetAttribute("style", "width: 100%; height: 98%;")
             __BuildControl__control39(__ctrl.Triggers)
             Return __ctrl
         End Function
