@@ -11,9 +11,6 @@ Partial Class NS_DeliveryEntry
 
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         If Not IsPostBack Then
-            Dim objGeneralFunctions As New GenFunction
-            Dim objParticulateDetBAL As New IvParticulateBLL
-            Dim dtParticulateList As New DataTable
             hdnstatus.Value = "N"
             LoadInPatientInfo()
             LoadsavedsDetails()
@@ -107,7 +104,6 @@ Partial Class NS_DeliveryEntry
             Dim objInPatient As New InPatientBLL
             Dim objDeliveryBal As New DeliveryEntryBLL
             Dim dtInPatientInfo As New DataTable
-            Dim objdoctorBal As New DoctorBLL
             Dim dtdoctorinfo As New DataTable
             dtInPatientInfo = objInPatient.GetInPatientInfo(Request.QueryString("IpNo").ToString)
             divLbl_pId.InnerText = Request.QueryString("Pt_No").ToString
@@ -121,7 +117,6 @@ Partial Class NS_DeliveryEntry
             rptconductrnus.DataSource = dtdoctorinfo
             rptconductrnus.DataBind()
             If dtInPatientInfo.Rows.Count > 0 Then
-                Dim dtAdmitDate As DateTime = CDate(dtInPatientInfo.Rows(0)("AdmitDate"))
                 Dim objGenFun As New GenFunction
                 divLbl_AdmitDate.InnerText = objGenFun.GetDateString(CDate(dtInPatientInfo.Rows(0)("AdmitDate")), "dd/MM/yyyy hh:mm:ss tt")
                 Dim strAge As String = "<span>"
@@ -139,10 +134,8 @@ Partial Class NS_DeliveryEntry
                 divLbl_PatientName.InnerHtml = HttpUtility.HtmlEncode(dtInPatientInfo.Rows(0)("PatientName")) & ",    " & strAge
                 divLbl_NursingStation.InnerText = CStr(dtInPatientInfo.Rows(0)("NursingStation"))
                 divLbl_RoomType.InnerText = CStr(dtInPatientInfo.Rows(0)("RoomType"))
-                Dim strRoom As String
                 If IsDBNull(dtInPatientInfo.Rows(0)("RMC_DESC")) <> True Then
-                    strRoom = CStr(dtInPatientInfo.Rows(0)("RMC_DESC"))
-                    Div_Room.InnerText = strRoom
+                    Div_Room.InnerText = CStr(dtInPatientInfo.Rows(0)("RMC_DESC"))
                 Else
                     Div_Room.InnerText = ""
                 End If
