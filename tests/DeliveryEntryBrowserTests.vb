@@ -78,6 +78,8 @@ Public Class DeliveryEntryBrowserTests
         B.Find("#btSave").Click()
         B.Acknowledge("Warning", "Delivery date missing.")
         B.WaitUntil(Function() CBool(B.Js("return $('#txtgravida')[0].oldBox === undefined;")))
+        ' The picker holds back today's later times only while it stands at the server's minute, as on first load.
+        B.Js("$('#txtdeliverydatetime').val(strServerTime);")
         CheckPickers()
     End Sub
 
